@@ -141,11 +141,8 @@ Module ModMomentShear
     ''' </summary>
     Sub DataCont()
         If M.ly / M.lx > 2 Then
-            ' System.Drawing colour equality also compares whether a colour is a named known
-            ' colour. An edge image must therefore hold Color.Green itself or the form's
-            ' BackColor. Any other colour, including an unnamed colour with the same ARGB, matches
-            ' no branch and leaves the earlier Beta values in place.
-            If FormData.ImgLfly.BackColor = FormData.BackColor And FormData.ImgRtly.BackColor = Color.Green Then
+            ' The ends are read from the edge boxes the user ticks (ticked = discontinuous).
+            If Not FormData.chkLf.Checked And FormData.chkRt.Checked Then
                 MLf.BetaM = 0.086
                 MLf.BetaV = 0.6
                 MRt.BetaM = 0
@@ -156,7 +153,7 @@ Module ModMomentShear
                 MBtm.BetaV = 0
                 MMdX.BetaM = 0.086
                 MMdY.BetaM = 0
-            ElseIf FormData.ImgLfly.BackColor = FormData.BackColor And FormData.ImgRtly.BackColor = FormData.BackColor Then
+            ElseIf Not FormData.chkLf.Checked And Not FormData.chkRt.Checked Then
                 MLf.BetaM = 0.063
                 MLf.BetaV = 0.5
                 MRt.BetaM = 0.063
@@ -167,7 +164,7 @@ Module ModMomentShear
                 MBtm.BetaV = 0
                 MMdX.BetaM = 0.063
                 MMdY.BetaM = 0
-            ElseIf FormData.ImgLfly.BackColor = Color.Green And FormData.ImgRtly.BackColor = FormData.BackColor Then
+            ElseIf FormData.chkLf.Checked And Not FormData.chkRt.Checked Then
                 MLf.BetaM = 0
                 MLf.BetaV = 0.4
                 MRt.BetaM = 0.086
@@ -178,7 +175,7 @@ Module ModMomentShear
                 MBtm.BetaV = 0
                 MMdX.BetaM = 0.086
                 MMdY.BetaM = 0
-            ElseIf FormData.ImgLfly.BackColor = Color.Green And FormData.ImgRtly.BackColor = Color.Green Then
+            ElseIf FormData.chkLf.Checked And FormData.chkRt.Checked Then
                 MLf.BetaM = 0
                 MLf.BetaV = 0.5
                 MRt.BetaM = 0

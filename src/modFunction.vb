@@ -1619,6 +1619,9 @@ Module modFunction
             ' The radio buttons need the exact text, while the run selection below compares
             ' trimmed upper case. An unlisted type sets no button and runs no analysis, but
             ' MomentArea and RRun2 still run.
+            ' A newly checked type button resets the edge boxes, so the edges read from the file
+            ' are kept and ticked again after it.
+            Dim Edges() As Boolean = {FormData.chkTp.Checked, FormData.chkBtm.Checked, FormData.chkLf.Checked, FormData.chkRt.Checked}
             Select Case M.TypeSlab
                 Case "Restrainted Slab"
                     FormData.rbRSlab.Checked = True
@@ -1629,6 +1632,8 @@ Module modFunction
                 Case "Continuous Slab"
                     FormData.rbContSlab.Checked = True
             End Select
+            FormData.chkTp.Checked = Edges(0) : FormData.chkBtm.Checked = Edges(1)
+            FormData.chkLf.Checked = Edges(2) : FormData.chkRt.Checked = Edges(3)
 
             'barreinf
             FormReinf.cmbTpSpcMain.Text = MTp.RSpcX
