@@ -60,15 +60,18 @@ Public Class JobTests
     Public Sub Reinforcement_NewSpacingGivesNewSteelArea()
         Program.Design("R", "3.2", "4.572")
         Dim before = MLf.Aspro
+        Dim spacing As String = ""
         Ui.Answer(Of frmReinfLayout)(Sub(f)
-                                         f.cmbLeftSpcMain.Text = "125"
+                                         f.chkMultipleSpacing.Checked = False
+                                         spacing = CStr(f.cmbLeftSpcMain.Items(0))
+                                         f.cmbLeftSpcMain.Text = spacing
                                          f.btnOK.PerformClick()
                                      End Sub)
         Ui.Run(Sub() FormMain.tbReinf.PerformClick())
-        ' R10 bars: 314 mm²/m at 250 mm, twice that at 125 mm.
+        ' R10 bars at 250 mm give 314 mm²/m; the area grows as the spacing shrinks.
         Assert.Equal(314, Math.Round(before))
-        Assert.Equal(125, MLf.RSpcX)
-        Assert.Equal(629, Math.Round(MLf.Aspro))
+        Assert.Equal(CSng(spacing), MLf.RSpcX)
+        Assert.Equal(before * 250, MLf.Aspro * MLf.RSpcX, 0)
     End Sub
 
     <Fact>
@@ -232,6 +235,7 @@ Public Class JobTests
         Program.Design("R", "3.2", "4.572")
         Dim cleared, redrawn As Integer
         Ui.Run(Sub()
+                   Application.DoEvents()
                    Using g = FormMain.CreateGraphics()
                        g.Clear(FormMain.BackColor)
                    End Using

@@ -10,6 +10,7 @@ Module Ui
     Private Host As Control
     Private ReadOnly Answers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Private ReadOnly Handled As New HashSet(Of Form)
+    Private ReadOnly Seen As New HashSet(Of Form)
     ''' <summary>The texts of the message boxes shown since the last Reset.</summary>
     Public ReadOnly Messages As New List(Of String)
 
@@ -74,6 +75,12 @@ Module Ui
                                      ' inside its main window's message loop.
                                      ModSlab.Main()
                                  End Sub)
+        ' Mono finalizes the forms when the runner exits, and fails there on their disposed fonts.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                            For Each f In Seen.Concat({FormMain, FormData, FormReinf, FormDefault})
+                                                                GC.SuppressFinalize(f)
+                                                            Next
+                                                        End Sub
         thread.IsBackground = True
         thread.SetApartmentState(ApartmentState.STA)
         thread.Start()
@@ -82,6 +89,7 @@ Module Ui
 
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            Seen.Add(f)
             If Not f.Visible OrElse Handled.Contains(f) Then Continue For
             Dim act As Action(Of Form) = Nothing
             SyncLock Answers
