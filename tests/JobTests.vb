@@ -7,9 +7,7 @@ Imports Xunit
 ''' <summary>One test a job of shared/JOBS.md, through the program's own forms and handlers.</summary>
 Public Class JobTests
     Public Sub New()
-        Ui.Reset()
-        File.Delete(Path.Combine(Application.StartupPath, "userdefault.dft"))
-        ModData.FileName = ""
+        Program.Reset()
     End Sub
 
     <Fact>

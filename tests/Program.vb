@@ -5,6 +5,13 @@ Imports System.IO
 ''' and reads back what the main window shows.
 ''' </summary>
 Module Program
+    ''' <summary>Before each test: no queued answers, no user defaults, no open file name.</summary>
+    Sub Reset()
+        Ui.Reset()
+        File.Delete(Path.Combine(Application.StartupPath, "userdefault.dft"))
+        ModData.FileName = ""
+    End Sub
+
     ''' <summary>A new folder under the temp folder for the files one test writes.</summary>
     Function TempFolder() As String
         Dim folder = Path.Combine(Path.GetTempPath(), "slab-" & Guid.NewGuid().ToString("N"))

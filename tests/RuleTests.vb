@@ -4,9 +4,7 @@ Imports Xunit
 ''' <summary>The rules, branches and refusals that the jobs rest on.</summary>
 Public Class RuleTests
     Public Sub New()
-        Ui.Reset()
-        File.Delete(Path.Combine(Application.StartupPath, "userdefault.dft"))
-        ModData.FileName = ""
+        Program.Reset()
     End Sub
 
     <Fact>
