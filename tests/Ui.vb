@@ -3,8 +3,9 @@ Imports System.Threading
 
 ''' <summary>
 ''' Starts the program (ModSlab.Main) on one UI thread, runs each test's work there, and answers
-''' the dialogs the program opens: each test queues its answers before it acts. A message box that no answer expects is
-''' recorded and closed, and so is any other unexpected modal dialog, so that no test hangs.
+''' the dialogs the program opens: each test queues its answers before it acts. A message box
+''' that no answer expects is recorded and closed, and so is any other unexpected modal dialog,
+''' so that no test hangs.
 ''' </summary>
 Module Ui
     Private Host As Control
