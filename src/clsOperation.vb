@@ -187,19 +187,22 @@ Friend Class clsOperation
     End Sub
 
     ''' <summary>
-    ''' Writes to Error.txt in the program's start-up folder. The StreamWriter is created without an
-    ''' append flag, so each call replaces the file and it holds only the latest entry. The writer
-    ''' is opened before the Try, so a failure to open it escapes to whoever called ProgramError.
+    ''' Writes "routine: message" to Error.txt in the program's start-up folder. The StreamWriter is
+    ''' created without an append flag, so each call replaces the file and it holds only the latest
+    ''' entry. The writer is opened before the Try, so a failure to open it escapes to whoever
+    ''' called ProgramError.
     ''' </summary>
     Public Sub ProgramError(ByRef strErrorExplain As String, ByRef strSubRoutineName As String)
 
         Dim fs As StreamWriter = New StreamWriter("" & System.Windows.Forms.Application.StartupPath & "\Error.txt")
 
         Try
-            fs.WriteLine(strErrorExplain, strSubRoutineName)
+            fs.WriteLine(strSubRoutineName & ": " & strErrorExplain)
             fs.Close()
 
         Catch ex As Exception
+            ' Closed first, so the call below can open the file again.
+            fs.Dispose()
             ProgramError(ex.Message, "ProgramError")
             MsgBox("Error: " & ex.Message, , "ProgramError")
         End Try
@@ -1907,11 +1910,11 @@ Friend Class clsOperation
 
         Try
 
-            NoWords = CountWords(SearchText, ",")
+            NoWords = CountWords(SearchText, Sperator)
             FoundMember = False
 
             For i = 1 To NoWords
-                If FindText = Field(SearchText, ",", i) Then
+                If FindText = Field(SearchText, Sperator, i) Then
                     ' Found Match Text
                     FoundMember = True
                     Position = i
@@ -1925,7 +1928,7 @@ Friend Class clsOperation
                     'DELETE LOGICIALS
                     If Position = 1 Then
                         ' FIRST POSITION OF THE STRING DATA
-                        SearchText = Replace(SearchText, FindText & Sperator, ReplaceText)
+                        SearchText = Replace(SearchText, FindText & Sperator, ReplaceText, 1, 1)
                         ' A lone field has no separator after it, so the Replace above finds
                         ' nothing and the text is cleared here.
                         If NoWords = 1 Then
@@ -1933,15 +1936,16 @@ Friend Class clsOperation
                         End If
                     ElseIf Position = NoWords Then
                         ' LAST POSITION OF THE STRING
-                        SearchText = Replace(SearchText, Sperator & FindText, ReplaceText)
+                        SearchText = Left(SearchText, Len(SearchText) - Len(Sperator & FindText))
                     Else
-                        ' MIDDLE POSTION OF THE STRING DATA
-                        SearchText = Replace(SearchText, FindText & Sperator, ReplaceText)
+                        ' MIDDLE POSTION OF THE STRING DATA: the first matching field is the first
+                        ' one with a separator on each side.
+                        SearchText = Replace(SearchText, Sperator & FindText & Sperator, Sperator, 1, 1)
                     End If
                     FoundMember = True
                 Else
-                    ' NOT DELETE LOGICIALS - DIRECT REPLACE THE SEARCH TEXT
-                    SearchText = Replace(SearchText, FindText, ReplaceText)
+                    ' NOT DELETE LOGICIALS - REPLACE THE MATCHING FIELD ONLY
+                    FindReplacewithSperatorAtPosition(SearchText, ReplaceText, Sperator, Position)
                     FoundMember = True
                 End If
             End If

@@ -12,15 +12,15 @@ Friend Class frmData
     Private Sub ImgTplx_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImgTplx.Click
         ' Green marks a discontinuous edge. The state is read back from the colour by comparing it
         ' with the form's own BackColor.
-        If ImgTplx.BackColor = Me.BackColor Then
-            ImgTplx.BackColor = System.Drawing.Color.Green
+        If ImgTplx.BackColor <> Me.BackColor Then
+            ImgTplx.BackColor = Me.BackColor
             If Ndlx = 2 Then
                 Ndlx = 1
             ElseIf Ndlx = 1 Then
                 Ndlx = 0
             End If
         Else
-            ImgTplx.BackColor = Me.BackColor
+            ImgTplx.BackColor = System.Drawing.Color.Green
             If Ndlx = 0 Then
                 Ndlx = 1
             ElseIf Ndlx = 1 Then
@@ -31,15 +31,15 @@ Friend Class frmData
         PaintSlab()
     End Sub
     Private Sub ImgLfly_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImgLfly.Click
-        If ImgLfly.BackColor = Me.BackColor Then
-            ImgLfly.BackColor = System.Drawing.Color.Green
+        If ImgLfly.BackColor <> Me.BackColor Then
+            ImgLfly.BackColor = Me.BackColor
             If Ndly = 2 Then
                 Ndly = 1
             ElseIf Ndly = 1 Then
                 Ndly = 0
             End If
         Else
-            ImgLfly.BackColor = Me.BackColor
+            ImgLfly.BackColor = System.Drawing.Color.Green
             If Ndly = 0 Then
                 Ndly = 1
             ElseIf Ndly = 1 Then
@@ -50,15 +50,15 @@ Friend Class frmData
         PaintSlab()
     End Sub
     Private Sub ImgRtly_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImgRtly.Click
-        If ImgRtly.BackColor = Me.BackColor Then
-            ImgRtly.BackColor = System.Drawing.Color.Green
+        If ImgRtly.BackColor <> Me.BackColor Then
+            ImgRtly.BackColor = Me.BackColor
             If Ndly = 2 Then
                 Ndly = 1
             ElseIf Ndly = 1 Then
                 Ndly = 0
             End If
         Else
-            ImgRtly.BackColor = Me.BackColor
+            ImgRtly.BackColor = System.Drawing.Color.Green
             If Ndly = 0 Then
                 Ndly = 1
             ElseIf Ndly = 1 Then
@@ -69,15 +69,15 @@ Friend Class frmData
         PaintSlab()
     End Sub
     Private Sub ImgBtnlx_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImgBtnlx.Click
-        If ImgBtnlx.BackColor = Me.BackColor Then
-            ImgBtnlx.BackColor = System.Drawing.Color.Green
+        If ImgBtnlx.BackColor <> Me.BackColor Then
+            ImgBtnlx.BackColor = Me.BackColor
             If Ndlx = 2 Then
                 Ndlx = 1
             ElseIf Ndlx = 1 Then
                 Ndlx = 0
             End If
         Else
-            ImgBtnlx.BackColor = Me.BackColor
+            ImgBtnlx.BackColor = System.Drawing.Color.Green
             If Ndlx = 0 Then
                 Ndlx = 1
             ElseIf Ndlx = 1 Then
@@ -144,17 +144,14 @@ Friend Class frmData
         M.Ndy = CByte(Ndly)
     End Sub
     ''' <summary>
-    ''' Applies each edge's checkbox state to the counts again, one step per edge. A checked edge
-    ''' raises its count and an unchecked edge lowers it, without going past 0 or 2.
+    ''' Counts the edges again from their checkboxes: each checked edge raises its count from 0,
+    ''' without going past 2. TypePanel then names the panel from these counts.
     ''' </summary>
     Public Sub PaintSlab()
+        Ndlx = 0
+        Ndly = 0
         If chkLf.Checked = False Then
             pnlLf.BackColor = Color.White
-            If Ndly = 2 Then
-                Ndly = 1
-            ElseIf Ndly = 1 Then
-                Ndly = 0
-            End If
         Else
             pnlLf.BackColor = Color.Green
             If Ndly = 0 Then
@@ -166,12 +163,6 @@ Friend Class frmData
 
         If chkTp.Checked = False Then
             pnlTp.BackColor = Color.White
-            If Ndlx = 2 Then
-                Ndlx = 1
-            ElseIf Ndlx = 1 Then
-                Ndlx = 0
-            End If
-
         Else
             pnlTp.BackColor = Color.Green
             If Ndlx = 0 Then
@@ -184,11 +175,6 @@ Friend Class frmData
 
         If chkRt.Checked = False Then
             pnlRt.BackColor = Color.White
-            If Ndly = 2 Then
-                Ndly = 1
-            ElseIf Ndly = 1 Then
-                Ndly = 0
-            End If
         Else
             pnlRt.BackColor = Color.Green
             If Ndly = 0 Then
@@ -200,11 +186,6 @@ Friend Class frmData
 
         If chkBtm.Checked = False Then
             pnlBtm.BackColor = Color.White
-            If Ndlx = 2 Then
-                Ndlx = 1
-            ElseIf Ndlx = 1 Then
-                Ndlx = 0
-            End If
         Else
             pnlBtm.BackColor = Color.Green
             If Ndlx = 0 Then
@@ -213,6 +194,7 @@ Friend Class frmData
                 Ndlx = 2
             End If
         End If
+        TypePanel()
     End Sub
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         If CheckValid(cmblx) Then

@@ -381,7 +381,7 @@ Partial Public Class frmMainSlab
         If M.TypeSlab = "Cantilever Slab" Then
             ' A cantilever's middle bars are labelled as top bars in black. Other panel types
             ' label them as bottom bars in gray.
-            mySize = myGraphic.MeasureString("[TOP BAR", myFont)
+            mySize = myGraphic.MeasureString("[TOP BAR]", myFont)
             POSX1 = Me.Width / 2 - mySize.Width / 2
             POSY1 = Me.Height / 2
             myGraphic.DrawString("[TOP BAR]", myFont, myBrush, POSX1, POSY1)
@@ -398,7 +398,7 @@ Partial Public Class frmMainSlab
             POSY1 = Me.Height / 2 + mySize.Height * 2
             myGraphic.DrawString("Y(" & Trim(MMdY.ReinfType) & Str(MMdY.RSize) & "-" & Trim(Format(MMdY.RSpcX, "###0")) & "c/c)", myFont, myBrush, POSX1, POSY1)
         Else
-            mySize = myGraphic.MeasureString("[BOT BAR", myFont)
+            mySize = myGraphic.MeasureString("[BOT BAR]", myFont)
             POSX1 = Me.Width / 2 - mySize.Width / 2
             POSY1 = Me.Height / 2
             myGraphic.DrawString("[BOT BAR]", myFont, MyBrush1, POSX1, POSY1)
@@ -466,6 +466,7 @@ Partial Public Class frmMainSlab
         MyPen.Dispose()
         MyBrush1.Dispose()
         myPen2.Dispose()
+        myGraphic.Dispose()
     End Sub
 
 End Class

@@ -164,6 +164,7 @@ Partial Public Class frmMainSlab
         DrawBrushRed.Dispose()
         DrawBrushBlue.Dispose()
         DrawPen.Dispose()
+        Gra.Dispose()
     End Sub
 
     ''' <summary>
@@ -259,6 +260,7 @@ Partial Public Class frmMainSlab
                 Gra.DrawString("=>" & Trim(M.ReinfType) & Str(M.RSize) & "-" & Format(M.RSpcX, "##0"), Drawfont, DrawBrush, CurrentX, CurrentY)
             End If
         End If
+        DrawBrushRed.Dispose()
     End Sub
     Private Sub PaintRowSF(ByVal Location As String, ByRef M As Support, ByVal CurrentX As Integer, ByVal CurrentY As Integer, ByVal Drawfont As System.Drawing.Font, ByVal DrawBrush As System.Drawing.Brush, ByVal Gra As Graphics)
         Dim MySize As SizeF
@@ -285,5 +287,6 @@ Partial Public Class frmMainSlab
         Else
             Gra.DrawString(" v>vc, fail", Drawfont, DrawBrushRed, CurrentX, CurrentY)
         End If
+        DrawBrushRed.Dispose()
     End Sub
 End Class

@@ -67,6 +67,7 @@ Partial Public Class frmMainSlab
 				Gra.Graphics.DrawString("=>" & Trim(M.ReinfType) & Str(M.RSize) & "-" & Format(M.RSpcX, "##0"), Drawfont, DrawBrush, CurrentX, CurrentY)
 			End If
 		End If
+		MyBrush.Dispose()
 	End Sub
 	
 	Private Sub PaintRowSF(ByVal Location As String, ByRef M As Support, ByVal CurrentX As Integer, ByVal CurrentY As Integer, ByVal Drawfont As System.Drawing.Font, ByVal DrawBrush As System.Drawing.Brush, ByVal Gra As System.Drawing.Printing.PrintPageEventArgs)
@@ -97,6 +98,7 @@ Partial Public Class frmMainSlab
 		Else
 			Gra.Graphics.DrawString(" v>vc, fail", Drawfont, MyBrush, CurrentX, CurrentY)
 		End If
+		MyBrush.Dispose()
 	End Sub
 	
 	
@@ -325,18 +327,17 @@ Partial Public Class frmMainSlab
 				SetName = Path.ChangeExtension(NewFileName, ".set")
 				
 				' An old-format .set file beside the opened file is converted only once. Both
-				' files are backed up with "old" added to the name, then converted, and the .set
-				' is deleted so the next open skips this step. Backup names carry no folder, so
-				' they land in the current directory. File.Copy does not overwrite, so an existing
-				' backup throws and the open stops in the Catch.
+				' files are backed up beside them with "old" added to the name, then converted, and
+				' the .set is deleted so the next open skips this step. File.Copy does not
+				' overwrite, so an existing backup throws and the open stops in the Catch.
 				If File.Exists(SetName) = True Then 
 					NewName = Path.GetFileNameWithoutExtension(NewFileName)
 					NewName = NewName & "old.slb"
-					File.Copy(NewFileName, NewName)
+					File.Copy(NewFileName, Path.Combine(Path.GetDirectoryName(NewFileName), NewName))
 					
 					NewName = Path.GetFileNameWithoutExtension(SetName)
 					NewName = NewName & "old.set"
-					File.Copy(SetName, NewName)
+					File.Copy(SetName, Path.Combine(Path.GetDirectoryName(SetName), NewName))
 					
 					Call ChangeDefaultFileFormat(SetName)
 					'Delete file *.set
@@ -347,9 +348,9 @@ Partial Public Class frmMainSlab
 				Call ReadUserSetting(NewFileName, False)
 				
 				' userdefault.dft in the startup folder is replaced by the .dft beside the opened
-				' file, but only when one already exists. It is deleted first because File.Copy
-				' does not overwrite.
-				If File.Exists(Application.StartupPath & "\userdefault.dft") = True Then
+				' file, but only when both exist. It is deleted first because File.Copy does not
+				' overwrite.
+				If File.Exists(Application.StartupPath & "\userdefault.dft") = True And File.Exists(Path.ChangeExtension(dialog.FileName, ".dft")) Then
 					File.Delete(Application.StartupPath & "\userdefault.dft")
 					
 					NewName = Path.ChangeExtension(dialog.FileName, ".dft")

@@ -26,10 +26,8 @@ Partial Public Class frmMainSlab
             'Read file until end of file if not processed
             Do
                 strBuf1 = ffin.ReadLine()
-                ' Comparing a String with = Nothing is also true for an empty string, so the first
-                ' blank line ends the read just as end of file does, and keys after it are never
-                ' seen.
-                If strBuf1 = Nothing Then Exit Do
+                ' Only the end of file ends the read; a blank line is read past.
+                If strBuf1 Is Nothing Then Exit Do
                 'Get rid of extra space between fields
                 strBuf1 = calc.TrimExtraSpace(strBuf1)
                 'field used to identified the type of parameter read

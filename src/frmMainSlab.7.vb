@@ -685,6 +685,7 @@ Partial Public Class frmMainSlab
         ' The summary is laid out for one page. Setting this false ends the print job after this
         ' page.
         gra.HasMorePages = False
+        ListFont.dispose()
         PrintFont.dispose()
         '
         ' dispose objects

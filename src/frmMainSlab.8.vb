@@ -41,8 +41,9 @@ Partial Public Class frmMainSlab
         strCover = ""
 
         'read data as lines
+        Dim sRead As StreamReader = Nothing
         Try
-            Dim sRead As StreamReader = New StreamReader(FileName)
+            sRead = New StreamReader(FileName)
             Dim sBuf As String
             Do
                 ' Counter starts at zero, so the first line read is case 1.
@@ -133,6 +134,7 @@ Partial Public Class frmMainSlab
         Catch exc As Exception
 
             ' Any failure in reading or converting ends here and is both logged and shown.
+            If sRead IsNot Nothing Then sRead.Close()
             calc.ProgramError(exc.Message, "ChangeDefaultFileFormat")
             MsgBox("Error: " & exc.Message & " - " & exc.Message, 0, "ChangeDefaultFileFormat")
 
@@ -145,6 +147,7 @@ Partial Public Class frmMainSlab
         Dim frmabout As New AboutBox
         ' This is modal and returns only when the about box closes.
         frmabout.ShowDialog()
+        frmabout.Dispose()
 
     End Sub
     Private Sub mnuHelpContents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpContents.Click, tbHelp.Click

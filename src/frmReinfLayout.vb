@@ -19,7 +19,7 @@ Friend Class frmReinfLayout
 		m_RunOnce = True
 	End Sub
 	
-	Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+	Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 		Try
 			If cmbLeftSpcMain.Text = "" Then
 				MsgBox("Main left spacing not set.", MsgBoxStyle.Critical)
@@ -568,7 +568,7 @@ Friend Class frmReinfLayout
 					SecBar.Enabled = True
 					AddSpacing(MainBar)
 					AddSpacing(SecBar)
-					If chkCombReinf.CheckState = CheckState.Checked Then
+					If chkCombReinf.CheckState = CheckState.Checked And Not FormData.rbCantSlab.Checked Then
 						chkCombReinf.Enabled = True
 						chkMultipleSize.Enabled = True
 						chkMultipleSpacing.Enabled = True
@@ -590,7 +590,7 @@ Friend Class frmReinfLayout
 					SecBar.Enabled = True
 					AddSpacing(MainBar)
 					AddSpacing(SecBar)
-					If chkCombReinf.CheckState = CheckState.Checked Then
+					If chkCombReinf.CheckState = CheckState.Checked And Not FormData.rbCantSlab.Checked Then
 						chkCombReinf.Enabled = True
 						chkMultipleSize.Enabled = True
 						chkMultipleSpacing.Enabled = True

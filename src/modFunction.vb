@@ -425,7 +425,7 @@ Module modFunction
     ''' onto 8; Long Mesh maps 5 to 8 onto 5 and 9 and 10 onto 6. Other sizes and types pass
     ''' through.
     ''' </summary>
-    Public Function CheckYDirectSize(ByRef ReinfType As ComboBox, ByRef dia As Single) As Integer
+    Public Function CheckYDirectSize(ByRef ReinfType As ComboBox, ByRef dia As Single) As Single
         ' Purpose      : assign the rebar size from the selection in the form
         ' Calling Proc : Form Reinf.GoReinf button.
         ' Proc Called  : None.
@@ -452,8 +452,6 @@ Module modFunction
                             Return dia
                     End Select
                 Case Else
-                    ' The return type is Integer, so a Sqr Mesh 6.5 passes through as 6 by
-                    ' round-half-to-even, and BarAssign stores that in MMdY.RSize.
                     Return dia
             End Select
         Catch ex As Exception
@@ -785,7 +783,7 @@ Module modFunction
                                     Case 9, 10
                                         MMdY.RSize = 6
                                 End Select
-                                MMdY.RSpcX = 200
+                                MMdY.RSpcX = 400
                                 MMdY.RSpcY = 100
                                 MMdY.Aspro = AsCount(MMdY.RSize, MMdY.RSpcX)
 
@@ -845,10 +843,9 @@ Module modFunction
                                 Tempat.RSpcY = 100
                                 Tempat.Aspro = AsCount(Tempat.RSize, Tempat.RSpcX)
 
-                                ' This branch compares with the Asreq argument and does not rerun
-                                ' MomentArea, so the requirement stays the one held when the call
-                                ' began.
-                                If Tempat.Aspro >= Asreq Then
+                                ' Rerun for the trial size, as the other support branches do.
+                                MomentArea()
+                                If Tempat.Aspro >= Tempat.Asreq Then
                                     Exit Sub
                                 ElseIf loopvalue = 10 And Tempat.Aspro < Tempat.Asreq Then
                                     AddErrMsg("Bar size not available at " & Location)
@@ -893,8 +890,9 @@ Module modFunction
 
     ''' <summary>
     ''' Starts from the combo spacing rounded to a multiple of 25 and capped at SpcMax. It then
-    ''' narrows by 25 until the area exceeds Asreq or the spacing reaches SpcMin. Round is
-    ''' round-half-to-even: 210 and 212.5 give 200, and 237.5 gives 250.
+    ''' narrows by 25 until the area exceeds Asreq or the spacing reaches SpcMin, which is tested
+    ''' too; the area stored is that of the spacing stored. Round is round-half-to-even: 210 and
+    ''' 212.5 give 200, and 237.5 gives 250.
     ''' </summary>
     Public Sub SpacingCount(ByRef Location As Support, ByRef Dist As ComboBox)
         ' Purpose      : Find the spacing
@@ -911,13 +909,12 @@ Module modFunction
                 SpacingX = calc.NCSng(FormDefault.txtSpcMax.Text)
             End If
 
-            ' If the starting spacing is already at or below SpcMin, the loop body never runs and
-            ' Aspro is stored as 0.
-            Do Until SpacingX <= calc.NCSng(FormDefault.txtSpcMin.Text)
+            ' A starting spacing at or below SpcMin is the only one tested.
+            Do
                 ' Area per metre = 1000 / spacing x dia² / 4 x 22/7. A 10 bar at 200 gives 392.9.
                 Aspro = (1000 / SpacingX) * Location.RSize * Location.RSize / 4 * 22 / 7
                 ' The test is strict, so an area exactly equal to Asreq does not stop the search.
-                If Aspro > Location.Asreq Then
+                If Aspro > Location.Asreq Or SpacingX <= calc.NCSng(FormDefault.txtSpcMin.Text) Then
                     Exit Do
                 End If
                 SpacingX = SpacingX - 25
@@ -1387,12 +1384,10 @@ Module modFunction
             FirstColumn = False
 
             Do
-                ' ReadLine returns Nothing at end of file. The test below also stops at an empty
-                ' line, because VB compares a Nothing string as equal to "", so nothing after a
-                ' blank line is read.
+                ' ReadLine returns Nothing at end of file; a blank line is read past.
                 ST = fsr.ReadLine 'Read the current line
                 'Read Until ReachEnd of File
-                If (ST = Nothing) Then Exit Do
+                If (ST Is Nothing) Then Exit Do
 
                 ST = calc.TrimExtraSpace(ST)
                 SlabVersion = calc.Field(ST, " ", 1)
@@ -2106,9 +2101,7 @@ Module modFunction
 
 
     ''' <summary>
-    ''' Same layout as WriteUserSetting, except that the ReadDefault branch writes the minimum
-    ''' spacing in double quotes. ReadUserSetting only trims, so the quotes would be read back as
-    ''' part of the value.
+    ''' Same layout as WriteUserSetting.
     ''' </summary>
     Public Sub WriteOldUserSetting(ByVal FileName As String, ByVal ReadDefault As Boolean)
         Dim V As String = Chr(34)
@@ -2118,7 +2111,7 @@ Module modFunction
                 Writer = New IO.StreamWriter(Application.StartupPath & "\" & FileName)
                 FileName = Fileinfo.ChangeFileExtension(Application.StartupPath & "\" & FileName, ".dft")
                 'need to add dir,filename.dat
-                Writer.WriteLine(Chr(34) & FormDefault.txtSpcMin.Text & Chr(34))
+                Writer.WriteLine(FormDefault.txtSpcMin.Text)
                 Writer.WriteLine(FormDefault.txtSpcMax.Text)
                 Writer.WriteLine(FormDefault.txtCover.Text)
                 Writer.WriteLine(FormDefault.txtDensity.Text)
@@ -2782,8 +2775,8 @@ Module modFunction
             M.n = 0
             M.ly = 0
             M.lx = 0
-            M.LFIL = 1.4
-            M.LFDL = 1.6
+            M.LFIL = 1.6
+            M.LFDL = 1.4
             M.IL = 0
             M.DL = 0
             M.density = 24

@@ -70,6 +70,32 @@ Public Class JobTests
         Assert.Equal(314, Math.Round(before))
         Assert.Equal(CSng(spacing), MLf.RSpcX)
         Assert.Equal(before * 250, MLf.Aspro * MLf.RSpcX, 0)
+
+        ' A 6.5 mm square mesh at mid span keeps its 6.5 mm cross layer.
+        Ui.Answer(Of frmReinfLayout)(Sub(f)
+                                         f.chkCombReinf.Checked = False
+                                         f.cmbMidType.SelectedItem = "Sqr Mesh"
+                                         f.lstMidSpan.SelectedIndex = 3
+                                         f.btnOK.PerformClick()
+                                     End Sub)
+        Ui.Run(Sub() FormMain.tbReinf.PerformClick())
+        Assert.Equal(6.5, MMdY.RSize)
+
+        ' Auto size: bars too small even at the minimum spacing keep the area of the spacing
+        ' stored; a long mesh's cross wires lie at 400 mm.
+        Program.Design("R", "3.2", "4.572", dl:="40")
+        Ui.Answer(Of frmReinfLayout)(Sub(f)
+                                         f.chkCombReinf.Checked = False
+                                         f.cmbMidType.SelectedItem = "Long Mesh"
+                                         f.cmbLeftSpcMain.Text = "200"
+                                         f.chkAutoDesign.Checked = True
+                                         f.btnOK.PerformClick()
+                                         f.chkAutoDesign.Checked = False
+                                     End Sub)
+        Ui.Run(Sub() FormMain.tbReinf.PerformClick())
+        Assert.Equal(AsCount(MLf.RSize, MLf.RSpcX), MLf.Aspro, 1)
+        Assert.Equal(400, MMdY.RSpcX)
+        Assert.Equal(AsCount(MMdY.RSize, 400), MMdY.Aspro, 1)
     End Sub
 
     <Fact>
@@ -133,6 +159,13 @@ Public Class JobTests
         Dim name = Path.Combine(Program.TempFolder(), "round.slb")
         ModData.FileName = name
         Ui.Run(Sub() FormMain.mnuFileSave.PerformClick())
+        ' A blank line in the file, no settings file beside it, user defaults in the program folder.
+        Dim lines = File.ReadAllLines(name).ToList()
+        lines.Insert(lines.IndexOf("*SLAB DATA*") + 1, "")
+        File.WriteAllLines(name, lines)
+        File.Delete(Path.ChangeExtension(name, ".dft"))
+        Dim user = Path.Combine(Application.StartupPath, "userdefault.dft")
+        File.Copy(Path.Combine(Application.StartupPath, "slabdefault.dft"), user)
         Program.Design("S", "3", "4")
         ModData.FileName = ""
         Ui.AnswerFile(name)
@@ -143,6 +176,7 @@ Public Class JobTests
         Assert.Equal("One short edge discontinuous", M.TypeOfPanel)
         Assert.Equal(saved, MTp.M, 3)
         Assert.Equal("Slab V1.0.0.0 [round.slb]", FormMain.Text)
+        Assert.True(File.Exists(user))
     End Sub
 
     <Fact>
@@ -253,7 +287,13 @@ Public Class JobTests
         Dim log = Path.Combine(Application.StartupPath, "Error.txt")
         File.Delete(log)
         Ui.Run(Sub() FormMain.ReadSlabData(name))
+        Assert.Contains("ReadSlabData", File.ReadAllText(log))
         Assert.Contains("many", File.ReadAllText(log))
         Assert.Contains(Ui.Messages, Function(m) m.StartsWith("ReadSlabData: Error:"))
+
+        ' A message with braces is logged as it is.
+        File.WriteAllLines(name, {"*VERSION 1.0.0.0", "*SLAB DATA*", "NDX:{1}"})
+        Ui.Run(Sub() FormMain.ReadSlabData(name))
+        Assert.Contains("{1}", File.ReadAllText(log))
     End Sub
 End Class

@@ -125,7 +125,7 @@ Public Class RuleTests
                                      End Sub)
         Ui.Run(Sub() FormMain.mnuDataReinf.PerformClick())
         Assert.True(stayed)
-        Assert.Contains(Ui.Messages, Function(m) m.Contains("Secondary top spacing not set."))
+        Assert.Single(Ui.Messages, Function(m) m.Contains("Secondary top spacing not set."))
     End Sub
 
     <Fact>
@@ -163,7 +163,7 @@ Public Class RuleTests
         Ui.AnswerFile(name)
         Ui.Run(Sub() FormMain.mnuFileOpen.PerformClick())
         Assert.False(File.Exists(setFile))
-        Assert.True(File.Exists(Path.GetFileNameWithoutExtension(setFile) & "old.set"))
+        Assert.True(File.Exists(Path.Combine(folder, Path.GetFileNameWithoutExtension(setFile) & "old.set")))
         Dim settings = File.ReadAllLines(Path.ChangeExtension(name, ".dft"))
         Assert.Equal({"30", "300", "35", "23", "30", "1.5", "1.7", "0.25", "3.5", "260", "0.15", "3.8", "460", "0.13", "3.9", "480"}, settings)
         Assert.Equal("460", FormDefault.txtYfy.Text)
