@@ -44,8 +44,6 @@ Module ModSlab
 
 
     Sub Main()
-        Dim Text As String = ""
-        Dim Key As String = ""
         ' Runs before ShowDialog so the defaults exist before the main window is first displayed.
         InitializeData()
         ' ShowDialog blocks until the main window closes. Main then returns and the program ends.

@@ -83,14 +83,12 @@ ProcError:
 
         Dim i As Integer, strChar As String
         ChangeFileExtension = Nothing
-        Dim Extension As String
         Dim ExtensionFound As Boolean
 
         ExtensionFound = False
         For i = Len(strFileName) To 1 Step -1
             strChar = Mid(strFileName, i, 1)
             If strChar = "." Then
-                Extension = Mid(strFileName, i + 1)
                 ExtensionFound = True
                 Exit For
             End If

@@ -8,11 +8,9 @@ Partial Public Class frmMainSlab
     Public Sub ReadSlabData(ByVal strFileName As String)
         Dim i As Short
         'reset i to 0
-        Dim j As Integer
         ' Its version is compared with the *VERSION line of the file.
         Dim NewAssembly = System.Reflection.Assembly.GetExecutingAssembly()
         i = 0
-        j = 0
         Dim blnFoundSlabData As Boolean
         ' The reader is opened outside the Try, so a missing or locked file raises to the caller
         ' instead of reaching the Catch below.

@@ -149,7 +149,6 @@ Partial Public Class frmMainSlab
 		Dim dialog As New SaveFileDialog
 		Dim Result As Boolean
 		Dim FileNameTmp As String = ""
-		Dim i As Integer
 		Dim MyAssembly As Reflection.Assembly
 		
 		Try
@@ -254,7 +253,6 @@ Partial Public Class frmMainSlab
 		Dim dialog As New SaveFileDialog
 		Dim Result As Boolean
 		Dim FileNameTmp As String = ""
-		Dim i As Integer
 		Dim MyAssembly As Reflection.Assembly
 		
 		MyAssembly = Reflection.Assembly.GetExecutingAssembly
@@ -375,7 +373,6 @@ Partial Public Class frmMainSlab
 	End Sub
 	
 	Private Sub QuerySaveOldStructure()
-		Dim i As Integer
 		Dim Result As Boolean
 		Dim FileNameTmp As String
 		Dim MyAssembly As Reflection.Assembly

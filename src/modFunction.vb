@@ -1223,7 +1223,6 @@ Module modFunction
         ' Proc Called  : writeBeamProperty, WriteEdge
         ' Update       : version 4 - include pt as surcharge
 
-        Dim i As Integer
         Dim PresentVersion As Reflection.Assembly
         'old version
         '*LEVEL:1 user not allar to do modificatio
@@ -2104,7 +2103,6 @@ Module modFunction
     ''' Same layout as WriteUserSetting.
     ''' </summary>
     Public Sub WriteOldUserSetting(ByVal FileName As String, ByVal ReadDefault As Boolean)
-        Dim V As String = Chr(34)
         Try
             Dim Writer As IO.TextWriter
             If ReadDefault Then
