@@ -116,7 +116,7 @@ Partial Public Class frmMainSlab
 		Call Draw()
 	End Sub
 	
-	Private Sub FrmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmMainSlab_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Dim MyAssembly As Reflection.Assembly
 		
 		MyAssembly = Reflection.Assembly.GetExecutingAssembly

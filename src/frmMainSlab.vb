@@ -111,7 +111,7 @@ Partial Public Class frmMainSlab
         CurrentIsRepaint = False
     End Sub
 
-    Private Sub FrmMain_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmMainSlab_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         ' Runs on every repaint, so the results or drawing reappear after the window is covered or
         ' resized.
         Draw()
